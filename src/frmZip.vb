@@ -60,7 +60,7 @@ Public Class frmZip
         gColor = Color.Orange
         fColor = Color.Red
 
-        LvFound = lvFiles.FindItemWithText(filename)
+        LvFound = lvFiles.Items.Cast(Of ListViewItem).FirstOrDefault(Function(item) item.Text = filename)
         If IsNothing(LvFound) Then
 
             lvFiles.Items.Add(New ListViewItem(New String() {filename, status, filesize, LastUpdated}))
