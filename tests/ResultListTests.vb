@@ -55,4 +55,27 @@ Public Class ResultListTests
             Assert.Equal({"List view to clipboard", "Error copying result to clipboard"}, answer.Captions)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub DeleteSelectedFileAnsweredYesMovesTheFileToTheTrash()
+        Dim trash As String = ProgramStart.NewFolder()
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", trash)
+        Dim yes As Boolean = False
+        Using form = SearchedForm(), answer As New DialogAnswer(Sub(f) f.DialogResult = If(yes, DialogResult.Yes, DialogResult.No))
+            Dim file As String = form.lvFiles.Items(0).Text
+            form.lvFiles.Items(0).Focused = True
+            form.DeleteSelectedFileToolStripMenuItem.PerformClick()
+            Assert.Equal(3, form.lvFiles.Items.Count)
+            Assert.True(IO.File.Exists(file))
+
+            yes = True
+            form.DeleteSelectedFileToolStripMenuItem.PerformClick()
+            Assert.Equal({"Confirm delete", "Confirm delete"}, answer.Captions)
+            Assert.DoesNotContain(file, form.lvFiles.Items.Cast(Of ListViewItem).Select(Function(r) r.Text))
+            Assert.False(IO.File.Exists(file))
+            Dim name As String = Path.GetFileName(file)
+            Assert.True(IO.File.Exists(Path.Combine(trash, "Trash", "files", name)))
+            Assert.Contains("Path=" & file, IO.File.ReadAllText(Path.Combine(trash, "Trash", "info", name & ".trashinfo")))
+        End Using
+    End Sub
 End Class
