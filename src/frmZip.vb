@@ -121,12 +121,12 @@ Public Class frmZip
             Return fCount
         End If
 
-        ext = Path.GetExtension(fn.ToString)
+        ext = Path.GetExtension(fn.ToString).ToLower
         Dim Fname As String = fn.ToString
 
         ' A hit anywhere in the full path, folder names included, counts as found without the file
         ' being opened.
-        If filename.ToLower.Contains(sWord) Then
+        If If(MatchCase, filename, filename.ToLower).Contains(sWord) Then
             fCount = 1
 
         Else
@@ -177,9 +177,10 @@ Public Class frmZip
 
                     Using archive As ZipArchive = ZipFile.Open(Fname, ZipArchiveMode.Read)
 
-                        ' A workbook without xl/sharedStrings.xml lands in the catch and reports 3
-                        ' before xl/workbook.xml is tried.
+                        ' A workbook without xl/sharedStrings.xml, such as one holding only
+                        ' numbers, has xl/workbook.xml searched in its place.
                         dr = archive.GetEntry("xl/sharedStrings.xml")
+                        If dr Is Nothing Then dr = archive.GetEntry("xl/workbook.xml")
 
                         sr = New StreamReader(dr.Open())
 
@@ -279,7 +280,7 @@ Public Class frmZip
                     ' RTF, which reports 3. Find returns the index of the first hit or -1.
                     Dim rText As New RichTextBox
                     rText.LoadFile(filename)
-                    If rText.Find(sWord) >= 0 Then
+                    If rText.Find(sWord, If(MatchCase, RichTextBoxFinds.MatchCase, RichTextBoxFinds.None)) >= 0 Then
                         fCount = 1
                     End If
                     rText.Dispose()
@@ -410,7 +411,7 @@ Public Class frmZip
                     ' A file with no matching branch is read only when its extension is not in
                     ' BinaryExtensionList and IsFileText judges it to be text. Otherwise it is
                     ' skipped with 2.
-                    If Not fTypeListBinary.Contains(ext.ToLower) And IsFileText(Fname) Then
+                    If Not fTypeListBinary.Contains(ext.ToLower) AndAlso IsFileText(Fname) Then
                         If Not MatchCase Then
                             fStr = My.Computer.FileSystem.ReadAllText(Fname).ToLower
                         Else
@@ -754,7 +755,7 @@ Public Class frmZip
 
         Dim nonprintcount As Integer = 0
         Dim testnum As Integer = 512
-        Dim FileSteam As FileStream = File.Open(filePath, FileMode.Open)  'Open Document, and go through bytes
+        Dim FileSteam As FileStream = File.Open(filePath, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)  'Open Document, and go through bytes
         Dim mb(testnum - 1) As Byte
         Dim bytesRead As Integer = FileSteam.Read(mb, 0, testnum)
 
@@ -832,12 +833,14 @@ Public Class frmZip
             Dim ji As Integer = 0
             Using f1 As StreamReader = New StreamReader(TextFile, System.Text.Encoding.UTF8)
                 While f1.Peek <> -1
-                    ' Each line must hold at least one "|". For "calf|calves", columns 0 and 1 get
-                    ' calf and calves. Text after a second "|" is ignored, and a line with no "|"
-                    ' throws here.
+                    ' For "calf|calves", columns 0 and 1 get calf and calves. Text after a second
+                    ' "|" is ignored, and a line with no "|", such as a blank line, leaves its row
+                    ' Nothing.
                     Dim stp() As String = f1.ReadLine.Split("|")
-                    lkp(ji, 0) = stp(0)
-                    lkp(ji, 1) = stp(1)
+                    If stp.Length > 1 Then
+                        lkp(ji, 0) = stp(0)
+                        lkp(ji, 1) = stp(1)
+                    End If
 
                     ji += 1
                 End While

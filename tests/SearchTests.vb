@@ -14,6 +14,8 @@ Public Class SearchTests
         File.WriteAllText(Path.Combine(folder, "readings.dat"), "a dog")
         File.WriteAllText(Path.Combine(folder, "backup.zip"), "fox")
         File.WriteAllText(Path.Combine(folder, "locked.docx"), "fox")
+        MakeZip(Path.Combine(folder, "SHOUT.DOCX"), "word/document.xml", "<w:t>fox</w:t>")
+        File.WriteAllText(Path.Combine(folder, "held.out"), "fox")
         ' A file whose path starts another file's path gets its own row, whichever is listed first.
         For i = 1 To 8
             For Each name In If(i Mod 2 = 0, {"draft.txt", "draft.txt.old"}, {"draft.txt.old", "draft.txt"})
@@ -21,12 +23,14 @@ Public Class SearchTests
             Next
         Next
 
-        Using form = ProgramStart.OpenMainForm()
+        ' Another program reads held.out while the search runs.
+        Using form = ProgramStart.OpenMainForm(), held As New FileStream(Path.Combine(folder, "held.out"), FileMode.Open, FileAccess.Read, FileShare.Read)
             Search(form, "fox", folder)
 
             Dim listed = Rows(form)
             For Each row In {"report.docx Found", "strings.xlsx Found", "sheets.xlsx Found", "slides.pptx Found", "letter.odt Found",
-                             "diagram.vsdx Found", "memo.rtf Found", "notes.txt Found", "readings.dat Not Found", "backup.zip Skip", "locked.docx Error"}
+                             "diagram.vsdx Found", "memo.rtf Found", "notes.txt Found", "readings.dat Not Found", "backup.zip Skip", "locked.docx Error",
+                             "SHOUT.DOCX Found", "held.out Found"}
                 Assert.Contains(row, listed)
             Next
             Assert.Equal(Directory.GetFiles(folder).Length, listed.Count)
@@ -52,20 +56,21 @@ Public Class SearchTests
     Public Sub MatchCaseSubFoldersAndPatternChangeTheRows()
         Dim folder As String = ProgramStart.NewFolder()
         File.WriteAllText(Path.Combine(folder, "upper.txt"), "A FOX")
+        File.WriteAllText(Path.Combine(folder, "upper.rtf"), "{\rtf1\ansi A FOX}")
         File.WriteAllText(Path.Combine(folder, "table.csv"), "fox")
         File.WriteAllText(Path.Combine(Directory.CreateDirectory(Path.Combine(folder, "sub")).FullName, "deep.txt"), "fox")
 
         Using form = ProgramStart.OpenMainForm()
             Search(form, "fox", folder)
-            Assert.Equal({"table.csv Found", "upper.txt Found"}, Rows(form).OrderBy(Function(r) r))
+            Assert.Equal({"table.csv Found", "upper.rtf Found", "upper.txt Found"}, Rows(form).OrderBy(Function(r) r))
 
             form.chkMatchCase.Checked = True
             Search(form, "fox", folder)
-            Assert.Equal({"table.csv Found", "upper.txt Not Found"}, Rows(form).OrderBy(Function(r) r))
+            Assert.Equal({"table.csv Found", "upper.rtf Not Found", "upper.txt Not Found"}, Rows(form).OrderBy(Function(r) r))
 
             form.chkSubFolders.Checked = True
             Search(form, "fox", folder)
-            Assert.Equal({"deep.txt Found", "table.csv Found", "upper.txt Not Found"}, Rows(form).OrderBy(Function(r) r))
+            Assert.Equal({"deep.txt Found", "table.csv Found", "upper.rtf Not Found", "upper.txt Not Found"}, Rows(form).OrderBy(Function(r) r))
 
             form.txtFilePattern.Text = "*.txt"
             Search(form, "fox", folder)

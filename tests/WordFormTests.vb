@@ -14,6 +14,15 @@ Public Class WordFormTests
             Search(form, "calf", folder)
             Assert.Equal({"herd.txt Found"}, Rows(form))
         End Using
+
+        ' A dictionary with a blank line still loads, and its other lines still serve.
+        File.WriteAllText("lemmatization.txt", vbLf & "calf|calves" & vbLf)
+        Using form As New frmZip
+            form.Show()
+            form.chkWordform.Checked = True
+            Search(form, "calf", folder)
+            Assert.Equal({"herd.txt Found"}, Rows(form))
+        End Using
     End Sub
 
     <Fact>
