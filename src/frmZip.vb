@@ -611,8 +611,8 @@ Public Class frmZip
                     mycnt += 1
 
                     ' DoEvents lets the KeyDown handler run and set gbSearchCancel, and keeps the
-                    ' window painting. It also lets other menu and button clicks run in the middle
-                    ' of the search.
+                    ' window painting. It also lets other menu clicks run in the middle of the
+                    ' search. Search and the column headers wait until it ends.
                     Application.DoEvents()
                     ' Cancel is checked only between files, so a large file that is already being
                     ' read finishes first.
@@ -854,6 +854,8 @@ Public Class frmZip
 
     Private Sub BtnSearch_Click(sender As Object, e As EventArgs) Handles btnSearch.Click
         ' Search button
+        ' While a search runs the button reads "Press [Esc] to cancel", and a click is ignored.
+        If btnSearch.Text <> "&Search" Then Exit Sub
         ' Allow sorting of all columns
         lvFiles.ListViewItemSorter = Nothing
         ' Clearing m_SortingColumn together with the header markers keeps lvFiles_ColumnClick from
@@ -952,6 +954,7 @@ Public Class frmZip
         rtbHelp.Rtf = htext.ToString
         rtbHelp.ReadOnly = True
         winHelp.ShowDialog()
+        winHelp.Dispose()
         Exit Sub
 
 
@@ -1077,6 +1080,8 @@ Public Class frmZip
     ''' </summary>
     Private Sub lvFiles_ColumnClick(sender As Object, e As ColumnClickEventArgs) Handles lvFiles.ColumnClick
         ' Column clicked
+        ' No sorting while a search adds rows, since ListViewItemAdd colours the last row.
+        If btnSearch.Text <> "&Search" Then Exit Sub
         ' Get the new sorting column.
         Dim new_sorting_column = lvFiles.Columns(e.Column)
 
