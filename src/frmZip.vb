@@ -20,7 +20,7 @@ Public Class frmZip
     Private m_SortingColumn As ColumnHeader
     ''' <summary>
     ''' Holds word-form pairs, one dictionary line per row in columns 0 and 1, and is resized in
-    ''' Form1_Load. Rows that are never filled stay Nothing. The = operator compares Nothing as an
+    ''' frmZip_Load. Rows that are never filled stay Nothing. The = operator compares Nothing as an
     ''' empty string, so such rows cannot match a search word of three or more characters.
     ''' </summary>
     Dim lkp(1, 2) As String
@@ -776,7 +776,7 @@ Public Class frmZip
     End Function
 
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmZip_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text += " v" & ProgVersion
         If Not File.Exists(AppDomain.CurrentDomain.SetupInformation.ConfigurationFile) Then
             MessageBox.Show("Configuration file missing. App will now exit.", "Config missing", MessageBoxButtons.OK, MessageBoxIcon.Error)
