@@ -96,11 +96,10 @@ Public Class frmZip
         Dim fCount As Integer = 0  ' 0 no match, 1 match, 2 skip, 3 errr
 
         Dim ext As String
-        Dim fn, fStr, sWord As String
+        Dim fStr, sWord As String
         Dim dr As ZipArchiveEntry
         Dim sr As StreamReader
 
-        fn = filename
         fStr = Nothing
         If Not MatchCase Then
             sWord = word.ToLower
@@ -115,14 +114,13 @@ Public Class frmZip
         Dim fTypeListText() As String = ConfigurationManager.AppSettings("TextExtensionList").Split(",")
         Dim fTypeListBinary() As String = ConfigurationManager.AppSettings("BinaryExtensionList").Split(",")
 
-        Dim ioFI As New IO.FileInfo(fn)
+        Dim ioFI As New IO.FileInfo(filename)
         If ioFI.Attributes.HasFlag(FileAttributes.Hidden) Then
             fCount = 2
             Return fCount
         End If
 
-        ext = Path.GetExtension(fn.ToString).ToLower
-        Dim Fname As String = fn.ToString
+        ext = Path.GetExtension(filename).ToLower
 
         ' A hit anywhere in the full path, folder names included, counts as found without the file
         ' being opened.
@@ -141,7 +139,7 @@ Public Class frmZip
 
                     ' A file that is not a valid zip archive, such as a password-protected Office
                     ' file, makes ZipFile.Open throw and reports 3.
-                    Using archive As ZipArchive = ZipFile.Open(Fname, ZipArchiveMode.Read)
+                    Using archive As ZipArchive = ZipFile.Open(filename, ZipArchiveMode.Read)
                         ' GetEntry returns Nothing for a missing part, and dr.Open then throws, so
                         ' a package without this part reports 3 rather than 0.
                         dr = archive.GetEntry("word/document.xml")
@@ -175,7 +173,7 @@ Public Class frmZip
 
                 Try
 
-                    Using archive As ZipArchive = ZipFile.Open(Fname, ZipArchiveMode.Read)
+                    Using archive As ZipArchive = ZipFile.Open(filename, ZipArchiveMode.Read)
 
                         ' A workbook without xl/sharedStrings.xml, such as one holding only
                         ' numbers, has xl/workbook.xml searched in its place.
@@ -233,7 +231,7 @@ Public Class frmZip
 
                 Try
 
-                    Using archive As ZipArchive = ZipFile.Open(Fname, ZipArchiveMode.Read)
+                    Using archive As ZipArchive = ZipFile.Open(filename, ZipArchiveMode.Read)
 
                         ' Every part is checked, and the loop keeps going after a hit.
                         ' ZipArchiveEntry.ToString gives the entry's full path inside the archive.
@@ -293,9 +291,9 @@ Public Class frmZip
 
                 Try
                     If Not MatchCase Then
-                        fStr = My.Computer.FileSystem.ReadAllText(Fname).ToLower
+                        fStr = My.Computer.FileSystem.ReadAllText(filename).ToLower
                     Else
-                        fStr = My.Computer.FileSystem.ReadAllText(Fname)
+                        fStr = My.Computer.FileSystem.ReadAllText(filename)
                     End If
 
                     If fStr.Contains(sWord) Then
@@ -316,9 +314,9 @@ Public Class frmZip
                     ' These binary formats are read as if they were text, so a word is found only
                     ' where the file stores it as plain ASCII bytes.
                     If Not MatchCase Then
-                        fStr = My.Computer.FileSystem.ReadAllText(Fname).ToLower
+                        fStr = My.Computer.FileSystem.ReadAllText(filename).ToLower
                     Else
-                        fStr = My.Computer.FileSystem.ReadAllText(Fname)
+                        fStr = My.Computer.FileSystem.ReadAllText(filename)
                     End If
 
                     If fStr.Contains(sWord) Then
@@ -337,7 +335,7 @@ Public Class frmZip
                 ' Opendocument
                 Try
 
-                    Using archive As ZipArchive = ZipFile.Open(Fname, ZipArchiveMode.Read)
+                    Using archive As ZipArchive = ZipFile.Open(filename, ZipArchiveMode.Read)
                         dr = archive.GetEntry("content.xml")
 
                         sr = New StreamReader(dr.Open())
@@ -367,7 +365,7 @@ Public Class frmZip
 
                     Dim myFoundFlag As Boolean = False
 
-                    Using archive As ZipArchive = ZipFile.Open(Fname, ZipArchiveMode.Read)
+                    Using archive As ZipArchive = ZipFile.Open(filename, ZipArchiveMode.Read)
 
                         For Each entry As ZipArchiveEntry In archive.Entries
                             Dim Ename As String = entry.ToString
@@ -411,11 +409,11 @@ Public Class frmZip
                     ' A file with no matching branch is read only when its extension is not in
                     ' BinaryExtensionList and IsFileText judges it to be text. Otherwise it is
                     ' skipped with 2.
-                    If Not fTypeListBinary.Contains(ext.ToLower) AndAlso IsFileText(Fname) Then
+                    If Not fTypeListBinary.Contains(ext) AndAlso IsFileText(filename) Then
                         If Not MatchCase Then
-                            fStr = My.Computer.FileSystem.ReadAllText(Fname).ToLower
+                            fStr = My.Computer.FileSystem.ReadAllText(filename).ToLower
                         Else
-                            fStr = My.Computer.FileSystem.ReadAllText(Fname)
+                            fStr = My.Computer.FileSystem.ReadAllText(filename)
                         End If
                         If fStr.Contains(sWord) Then
                             fCount = 1
@@ -472,8 +470,6 @@ Public Class frmZip
             Next
 
 
-            Dim Fname As String
-            Dim xt As String
             Dim fList() As String
 
             ' Test Folder exists
@@ -568,8 +564,6 @@ Public Class frmZip
                         Continue For
                     End If
 
-                    Dim ext As String = Path.GetExtension(filename.ToString)
-                    Fname = filename.ToString
                     ' CInt rounds half to even: 512 bytes gives 0.5 and shows 0, 1536 bytes shows
                     ' 2, and 2560 bytes also shows 2.
                     Dim myFsize As String = CInt(ioFI.Length / 1024)
@@ -586,17 +580,17 @@ Public Class frmZip
                             Case 1
                                 ' Found, increase count
                                 sFound += 1
-                                ListViewItemAdd(Fname, "Found", myFsize, myFDate)
+                                ListViewItemAdd(filename, "Found", myFsize, myFDate)
                                 Exit For
 
                             Case 2
                                 ' Skip
-                                ListViewItemAdd(Fname, "Skip", myFsize, myFDate)
+                                ListViewItemAdd(filename, "Skip", myFsize, myFDate)
                                 Exit For
 
                             Case 3
                                 ' Error opening
-                                ListViewItemAdd(Fname, "Error", myFsize, myFDate)
+                                ListViewItemAdd(filename, "Error", myFsize, myFDate)
                                 Exit For
 
                         End Select
@@ -605,7 +599,7 @@ Public Class frmZip
                     ' After a Skip or Error row this call changes nothing, since ListViewItemAdd
                     ' keeps the first status.
                     If sFound = 0 Then
-                        ListViewItemAdd(Fname, "Not Found", myFsize, myFDate)
+                        ListViewItemAdd(filename, "Not Found", myFsize, myFDate)
                     End If
                     pgb.Value = mycnt
                     mycnt += 1
@@ -634,8 +628,6 @@ Public Class frmZip
                         Continue For
                     End If
 
-                    Dim ext As String = Path.GetExtension(filename.ToString)
-                    Fname = filename.ToString
                     Dim myFsize As String = CInt(ioFI.Length / 1024)
                     Dim myFDate As String = ioFI.LastWriteTime.ToString("yyyy-MM-dd HH:mm")
 
@@ -652,19 +644,19 @@ Public Class frmZip
 
                             Case 2
                                 ' Skip
-                                ListViewItemAdd(Fname, "Skip", myFsize, myFDate)
+                                ListViewItemAdd(filename, "Skip", myFsize, myFDate)
 
                             Case 3
                                 ' Error opening
-                                ListViewItemAdd(Fname, "Error", myFsize, myFDate)
+                                ListViewItemAdd(filename, "Error", myFsize, myFDate)
 
                         End Select
 
                     Next
                     If sFound = myCount Then
-                        ListViewItemAdd(Fname, "Found", myFsize, myFDate)
+                        ListViewItemAdd(filename, "Found", myFsize, myFDate)
                     Else
-                        ListViewItemAdd(Fname, "Not Found", myFsize, myFDate)
+                        ListViewItemAdd(filename, "Not Found", myFsize, myFDate)
                     End If
                     pgb.Value = mycnt
                     mycnt += 1
