@@ -51,14 +51,14 @@ Public Class frmZip
 
         ' Check if already in the listview
         Dim LvFound As ListViewItem
-        Dim myColor As System.Drawing.Color
-        Dim xColor As System.Drawing.Color
-        Dim gColor As System.Drawing.Color
-        Dim fColor As System.Drawing.Color
-        myColor = Color.Blue
-        xColor = Color.Chocolate
-        gColor = Color.Orange
-        fColor = Color.Red
+        Dim foundColor As System.Drawing.Color
+        Dim notFoundColor As System.Drawing.Color
+        Dim skipColor As System.Drawing.Color
+        Dim errorColor As System.Drawing.Color
+        foundColor = Color.Blue
+        notFoundColor = Color.Chocolate
+        skipColor = Color.Orange
+        errorColor = Color.Red
 
         LvFound = lvFiles.Items.Cast(Of ListViewItem).FirstOrDefault(Function(item) item.Text = filename)
         If IsNothing(LvFound) Then
@@ -72,13 +72,13 @@ Public Class frmZip
             ' "Found". Any other text is coloured pink.
             Select Case status
                 Case "Found"
-                    lvFiles.Items(myRow).ForeColor = myColor
+                    lvFiles.Items(myRow).ForeColor = foundColor
                 Case "Not Found"
-                    lvFiles.Items(myRow).ForeColor = xColor
+                    lvFiles.Items(myRow).ForeColor = notFoundColor
                 Case "Skip"
-                    lvFiles.Items(myRow).ForeColor = gColor
+                    lvFiles.Items(myRow).ForeColor = skipColor
                 Case "Error"
-                    lvFiles.Items(myRow).ForeColor = fColor
+                    lvFiles.Items(myRow).ForeColor = errorColor
                 Case Else
                     lvFiles.Items(myRow).ForeColor = Color.Pink
             End Select
@@ -747,9 +747,9 @@ Public Class frmZip
 
         Dim nonprintcount As Integer = 0
         Dim testnum As Integer = 512
-        Dim FileSteam As FileStream = File.Open(filePath, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)  'Open Document, and go through bytes
+        Dim stream As FileStream = File.Open(filePath, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)  'Open Document, and go through bytes
         Dim mb(testnum - 1) As Byte
-        Dim bytesRead As Integer = FileSteam.Read(mb, 0, testnum)
+        Dim bytesRead As Integer = stream.Read(mb, 0, testnum)
 
         For k = 1 To bytesRead - 1
             ' Test here
@@ -758,7 +758,7 @@ Public Class frmZip
                 nonprintcount += 1
             End If
         Next
-        FileSteam.Close()
+        stream.Close()
 
         ' 0.1 * 512 = 51.2, so 51 zero pairs still counts as text and 52 counts as binary.
         If nonprintcount < 0.1 * testnum Then
@@ -817,10 +817,10 @@ Public Class frmZip
         ' word-form option. A relative path is resolved against the current directory.
         If File.Exists(TextFile) Then
             ' Read file
-            Dim counter1 As Integer = (File.ReadAllLines(TextFile)).Length
+            Dim lineCount As Integer = File.ReadAllLines(TextFile).Length
             ' One row per line plus one spare, since VB upper bounds are inclusive. Column 2 is
             ' never filled.
-            ReDim lkp(counter1, 2)
+            ReDim lkp(lineCount, 2)
 
             Dim ji As Integer = 0
             Using f1 As StreamReader = New StreamReader(TextFile, System.Text.Encoding.UTF8)
@@ -1189,9 +1189,9 @@ Public Class frmZip
     Private Sub EditConfigurationFileToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EditConfigurationFileToolStripMenuItem.Click
         ' Edit configuration file in notepad
         Try
-            Dim vb As DialogResult = MessageBox.Show("This will open configuration file for editing." & vbNewLine & "If configuration file is corrupted, this application may stop working." & vbNewLine & "Do you want to proceed?", "Edit config file?", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
+            Dim answer As DialogResult = MessageBox.Show("This will open configuration file for editing." & vbNewLine & "If configuration file is corrupted, this application may stop working." & vbNewLine & "Do you want to proceed?", "Edit config file?", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
 
-            If vb = DialogResult.Yes Then
+            If answer = DialogResult.Yes Then
                 ' Notepad
                 Dim psi As ProcessStartInfo = New ProcessStartInfo With {
                     .FileName = "Notepad.exe",
