@@ -549,14 +549,13 @@ Public Class frmZip
             End If
             pgb.Maximum = fList.Count * wlist.Length
 
-            Dim mycnt As Integer = 0
-            Dim myStr As String
-            Dim myCount As Integer
+            Dim filesDone As Integer = 0
+            Dim word As String
+            Dim wordCount As Integer
             If rbAny.Checked Then
                 ' Search - ANY Condition
-                mycnt = 0
+                filesDone = 0
                 For Each filename In fList
-                    myCount = wlist.Length
                     Dim sFound As Integer = 0
                     Dim ioFI As New IO.FileInfo(filename)
                     ' Hidden files are left out of the list altogether, not shown as skipped.
@@ -570,12 +569,12 @@ Public Class frmZip
                     Dim myFDate As String = ioFI.LastWriteTime.ToString("yyyy-MM-dd HH:mm")
 
                     For j = 0 To wlist.Length - 1
-                        myStr = wlist(j)
+                        word = wlist(j)
 
                         ' The first word that returns anything other than 0 ends the loop. A 1
                         ' lists the file as found. A 2 or 3 lists it as skipped or error without
                         ' trying the remaining words.
-                        Select Case WordFoundInFile(myStr, filename, chkMatchCase.Checked)
+                        Select Case WordFoundInFile(word, filename, chkMatchCase.Checked)
 
                             Case 1
                                 ' Found, increase count
@@ -601,8 +600,8 @@ Public Class frmZip
                     If sFound = 0 Then
                         ListViewItemAdd(filename, "Not Found", myFsize, myFDate)
                     End If
-                    pgb.Value = mycnt
-                    mycnt += 1
+                    pgb.Value = filesDone
+                    filesDone += 1
 
                     ' DoEvents lets the KeyDown handler run and set gbSearchCancel, and keeps the
                     ' window painting. It also lets other menu clicks run in the middle of the
@@ -617,9 +616,9 @@ Public Class frmZip
                 Next
             Else
                 ' Search - ALL Condition
-                mycnt = 0
+                filesDone = 0
                 For Each filename In fList
-                    myCount = wlist.Length
+                    wordCount = wlist.Length
 
                     Dim sFound As Integer = 0
 
@@ -635,9 +634,9 @@ Public Class frmZip
                     ' hit for each word. A 2 or 3 adds its row at once, so with results 1, 3, 1
                     ' the file shows "Error" and the final call below does nothing.
                     For j = 0 To wlist.Length - 1
-                        myStr = wlist(j)
+                        word = wlist(j)
 
-                        Select Case WordFoundInFile(myStr, filename, chkMatchCase.Checked)
+                        Select Case WordFoundInFile(word, filename, chkMatchCase.Checked)
                             Case 1
                                 ' Found, increase count
                                 sFound += 1
@@ -653,13 +652,13 @@ Public Class frmZip
                         End Select
 
                     Next
-                    If sFound = myCount Then
+                    If sFound = wordCount Then
                         ListViewItemAdd(filename, "Found", myFsize, myFDate)
                     Else
                         ListViewItemAdd(filename, "Not Found", myFsize, myFDate)
                     End If
-                    pgb.Value = mycnt
-                    mycnt += 1
+                    pgb.Value = filesDone
+                    filesDone += 1
                     Application.DoEvents()
 
                     If gbSearchCancel Then
